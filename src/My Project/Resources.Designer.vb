@@ -1,0 +1,31 @@
+Namespace My.Resources
+
+    '''<summary>
+    '''  The strongly-typed resources of My Project\Resources.resx.
+    '''</summary>
+    Friend Module Resources
+
+        Private resourceMan As Global.System.Resources.ResourceManager
+
+        Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+            Get
+                If Object.ReferenceEquals(resourceMan, Nothing) Then
+                    resourceMan = New Global.System.Resources.ResourceManager("Digital_Camera_File_Copy.Resources", GetType(Resources).Assembly)
+                End If
+                Return resourceMan
+            End Get
+        End Property
+
+        Friend ReadOnly Property folder_pictures() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("folder_pictures"), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property folder_video() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("folder_video"), System.Drawing.Bitmap)
+            End Get
+        End Property
+    End Module
+End Namespace
