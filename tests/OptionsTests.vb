@@ -25,8 +25,8 @@ Public Class OptionsTests
             Assert.Equal({"MMYYYY", "MMDDYYYY", ".MTS", ".PNG", "False"},
                          {saved.GetValue("VideoFolderFormat"), saved.GetValue("PictureFolderFormat"), saved.GetValue("VideoExtension"), saved.GetValue("PictureExtension"), saved.GetValue("RenameMODFile")})
             SwitchBackTo(main)
-            WaitFor(Function() Find(Of RichTextBox)(main, "rtbSettings").Text.Contains(".MTS"))
             Dim panel As String = Find(Of RichTextBox)(main, "rtbSettings").Text
+            Assert.Contains(".MTS", panel)
             Assert.Contains("MMDDYYYY", panel)
             Assert.Contains(".PNG", panel)
             Assert.Contains("False", panel)

@@ -22,9 +22,10 @@ Friend Module Ui
     ''' </summary>
     Friend Function Reset() As String
         Registry.CurrentUser.DeleteSubKeyTree(SettingsKey, False)
-        Dim options As New dlgOptions
-        options.SetDefaults(False)
-        options.WriteToRegistry()
+        Using options As New dlgOptions
+            options.SetDefaults(False)
+            options.WriteToRegistry()
+        End Using
         Dim target As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         Settings().SetValue("VideoLocation", target & "/Videos")
         Settings().SetValue("PictureLocation", target & "/Pictures")
@@ -77,12 +78,15 @@ Friend Module Ui
     ''' Mono, closing a modal dialog does not activate its owner again.
     ''' </summary>
     Friend Sub SwitchBackTo(ByVal main As frmMain)
+        Dim deactivated, activated As Boolean
+        AddHandler main.Deactivate, Sub() deactivated = True
+        AddHandler main.Activated, Sub() activated = deactivated
         Using other As New Form
             other.Show()
-            WaitFor(Function() Form.ActiveForm Is other)
+            WaitFor(Function() deactivated)
         End Using
         main.Activate()
-        WaitFor(Function() Form.ActiveForm Is main)
+        WaitFor(Function() activated)
     End Sub
 
     ''' <summary>Runs action and hands each modal form that opens meanwhile to respond, once.</summary>
@@ -101,6 +105,10 @@ Friend Module Ui
             timer.Start()
             action()
         End Using
+        ' Left to the finalizer, a closed dialog would reach its disposed owner from another thread.
+        For Each closed As Form In seen
+            closed.Dispose()
+        Next
     End Sub
 
     ''' <summary>Sets a message box's answer and returns its text.</summary>

@@ -8,4 +8,4 @@ runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tool
 . stubs/camera-card.sh
 export HOME="$(mktemp -d)" MONO_IOMAP=all
 bash stubs/shell-folders.sh
-xvfb-run -a -s "-screen 0 1024x768x24" bash -c 'openbox & sleep 1; mono --profile=camera "$0" tests/bin/Debug/net48/DigitalCameraFileCopy.Tests.dll -parallel none' "$runner"
+xvfb-run -a -s "-screen 0 1024x768x24" bash -c 'openbox & sleep 1; mono --profile=camera "$0" tests/bin/Debug/net48/DigitalCameraFileCopy.Tests.dll -parallel none -noappdomain' "$runner"
