@@ -28,7 +28,7 @@ static uint32_t drive_type (const uint16_t *root, int32_t length)
 
 	while (length > 1 && root [length - 1] == '/')
 		length--;
-	if (length != card_length)
+	if ((size_t) length != card_length)
 		return DRIVE_FIXED;
 	for (i = 0; i < length; i++)
 		if (root [i] != (unsigned char) card [i])
