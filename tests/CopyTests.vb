@@ -61,7 +61,7 @@ Public Class CopyTests
 
     <Fact>
     Public Sub EraseAfterCopyEmptiesTheCardOnlyWhenAskedAndAnsweredYes()
-        Dim target As String = Reset()
+        Reset()
         OnCard("DCIM/100/IMG.JPG", "DCIM/CLIP.MOV", "NOTES.TXT")
         File.SetAttributes(Card & "/DCIM/100/IMG.JPG", FileAttributes.ReadOnly)
         Using main As frmMain = ShowMain()
