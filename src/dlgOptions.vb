@@ -40,6 +40,7 @@ Public Class dlgOptions
         Dim regkey_system As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders")
         txtVideoLocation.Text = regkey_system.GetValue("My Video")
         txtPictureLocation.Text = regkey_system.GetValue("My Pictures")
+        regkey_system.Close()
 
         ' These strings must match items in the designer's list, because the drop-down only
         ' accepts listed values.
@@ -61,7 +62,6 @@ Public Class dlgOptions
         Dim regkey_software As RegistryKey = Registry.CurrentUser.OpenSubKey("Software", True)
         ' CreateSubKey opens the key if it exists and creates it otherwise.
         Dim regkey_appname As RegistryKey = regkey_software.CreateSubKey("Seltara\Digital Camera File Copy")
-        regkey_software = regkey_appname
 
         regkey_appname.SetValue("VideoLocation", txtVideoLocation.Text)
         regkey_appname.SetValue("PictureLocation", txtPictureLocation.Text)
@@ -99,5 +99,6 @@ Public Class dlgOptions
         ' RenameMODFile is saved as the text "True" or "False" and converted back to Boolean here.
         ' A missing value reads as Nothing, which converts to False.
         cbRenameModFile.Checked = regkey_appname.GetValue("RenameMODFile")
+        regkey_appname.Close()
     End Sub
 End Class

@@ -99,6 +99,7 @@ Public Class frmMain
             VideoFolderFormat = RegFrame.GetValue("VideoFolderFormat")
             PictureFolderFormat = RegFrame.GetValue("PictureFolderFormat")
             RenameMODFile = RegFrame.GetValue("RenameMODFile")
+            RegFrame.Close()
             rtbSettings.Text = "Video folder location:" & vbCrLf & vbTab & VideoLocation & _
             vbCrLf & "Video folder name format:" & vbCrLf & vbTab & VideoFolderFormat & vbCrLf & _
             "Video file extensions:" & vbCrLf & vbTab & VideoExtension & vbCrLf & _
@@ -293,7 +294,7 @@ Public Class frmMain
                 fi.Delete()
             Next fi
         Catch ex As Exception
-            MsgBox("An error occured while trying to delete " & fi.FullName & "." & vbCrLf & _
+            MsgBox("An error occured while trying to delete " & If(fi Is Nothing, CurrentRoot, fi.FullName) & "." & vbCrLf & _
                    "Program will will not continue. Please reformat the camera disk manually." & vbCrLf & _
                    ex.Message, MsgBoxStyle.Critical, "Erase was NOT Successful")
             currentDirectory = Nothing

@@ -18,9 +18,9 @@ Public Class StartTests
     Public Sub FirstRunWritesTheDefaults()
         Reset()
         Registry.CurrentUser.DeleteSubKeyTree(SettingsKey)
-        Dim shellFolders As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders")
         Using main As frmMain = ShowMain()
             WaitFor(Function() Find(Of RichTextBox)(main, "rtbSettings").Text <> "")
+            Dim shellFolders As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders")
             Dim panel As String = Find(Of RichTextBox)(main, "rtbSettings").Text
             Dim saved As RegistryKey = Registry.CurrentUser.OpenSubKey(SettingsKey)
             For Each value As String In {shellFolders.GetValue("My Video"), shellFolders.GetValue("My Pictures"), "YYYYMM", "YYYYMMDD", ".MOD .MPG .MPEG .MOV .AVI", ".JPG .JPEG .GIF .BMP", "True"}
