@@ -306,16 +306,16 @@ Public Class frmMain
     End Sub
 
     Private Sub copyfile(ByVal FileType As String, ByVal CurrentFile As FileInfo)
-        Dim y As String
-        Dim z As String
+        Dim DestinationFolder As String
+        Dim DestinationFile As String
         Dim FileNumber As Integer
 
-        y = CreateDirectory(FileType)
-        If y = "" Then
+        DestinationFolder = CreateDirectory(FileType)
+        If DestinationFolder = "" Then
             MsgBox("Can't access the destination folder." & vbCrLf & "Program will not continue.", MsgBoxStyle.Critical)
             Environment.Exit(0)
         End If
-        z = y & "\" & CurrentFile.Name
+        DestinationFile = DestinationFolder & "\" & CurrentFile.Name
 
 
         FileNumber = 1
@@ -323,13 +323,13 @@ Public Class frmMain
 
         ' The counter is added to the current name each time and the folder part is dropped. So
         ' IMG.JPG becomes IMG1.JPG, then IMG12.JPG, resolved in the current directory.
-        Do While (File.Exists(z))
-            z = System.IO.Path.GetFileNameWithoutExtension(z) & FileNumber & System.IO.Path.GetExtension(z)
+        Do While (File.Exists(DestinationFile))
+            DestinationFile = System.IO.Path.GetFileNameWithoutExtension(DestinationFile) & FileNumber & System.IO.Path.GetExtension(DestinationFile)
             FileNumber += 1
         Loop
 
         Try
-            CurrentFile.CopyTo(z)
+            CurrentFile.CopyTo(DestinationFile)
 
         Catch ex As Exception
             MsgBox("An error occured while trying to copy " & CurrentFile.FullName & "." & vbCrLf & "Program will will not continue." & vbCrLf & ex.Message, MsgBoxStyle.Critical)
@@ -338,23 +338,23 @@ Public Class frmMain
 
 
         ' The file counts as copied before any .MOD rename.
-        If File.Exists(z) Then
+        If File.Exists(DestinationFile) Then
             TotalCopied += 1
             pbStatus.Value = TotalCopied
             pbStatus.Refresh()
         End If
 
-        If UCase(Path.GetExtension(z)) = ".MOD" And RenameMODFile = True Then
-            Dim w As String
+        If UCase(Path.GetExtension(DestinationFile)) = ".MOD" And RenameMODFile = True Then
+            Dim RenamedFile As String
             ' The extension is appended, not replaced: CLIP.MOD becomes CLIP.MOD.MPG, and a name
             ' clash gives CLIP.MOD1.MPG.
-            w = z & ".MPG"
+            RenamedFile = DestinationFile & ".MPG"
             FileNumber = 1
-            Do While (File.Exists(w))
-                w = System.IO.Path.GetFileNameWithoutExtension(w) & FileNumber & System.IO.Path.GetExtension(w)
+            Do While (File.Exists(RenamedFile))
+                RenamedFile = System.IO.Path.GetFileNameWithoutExtension(RenamedFile) & FileNumber & System.IO.Path.GetExtension(RenamedFile)
                 FileNumber += 1
             Loop
-            Rename(z, w)
+            Rename(DestinationFile, RenamedFile)
         End If
 
 
