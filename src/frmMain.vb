@@ -71,12 +71,12 @@ Public Class frmMain
 
     Private Sub SetupRegistry()
         Dim OptionsForm As New dlgOptions
-        Dim HKCU As String = "Software\Seltara\Digital Camera File Copy"
-        Dim RegFrame As RegistryKey = Registry.CurrentUser.OpenSubKey(HKCU)
+        Dim AppKeyPath As String = "Software\Seltara\Digital Camera File Copy"
+        Dim AppKey As RegistryKey = Registry.CurrentUser.OpenSubKey(AppKeyPath)
 
         ' Defaults are written only when the key is absent, so saved settings are never
         ' overwritten.
-        If (RegFrame Is Nothing) Then
+        If (AppKey Is Nothing) Then
             OptionsForm.SetDefaults(False)
             OptionsForm.WriteToRegistry()
         End If
@@ -84,22 +84,22 @@ Public Class frmMain
     End Sub
 
     Private Sub GetParameters()
-        Dim HKCU As String
-        HKCU = "Software\Seltara\Digital Camera File Copy"
+        Dim AppKeyPath As String
+        AppKeyPath = "Software\Seltara\Digital Camera File Copy"
 
-        Dim RegFrame As RegistryKey = Registry.CurrentUser.OpenSubKey(HKCU)
-        If (RegFrame Is Nothing) Then
+        Dim AppKey As RegistryKey = Registry.CurrentUser.OpenSubKey(AppKeyPath)
+        If (AppKey Is Nothing) Then
             SetupRegistry()
         Else
 
-            VideoLocation = RegFrame.GetValue("VideoLocation")
-            PictureLocation = RegFrame.GetValue("PictureLocation")
-            VideoExtension = RegFrame.GetValue("VideoExtension")
-            PictureExtension = RegFrame.GetValue("PictureExtension")
-            VideoFolderFormat = RegFrame.GetValue("VideoFolderFormat")
-            PictureFolderFormat = RegFrame.GetValue("PictureFolderFormat")
-            RenameMODFile = RegFrame.GetValue("RenameMODFile")
-            RegFrame.Close()
+            VideoLocation = AppKey.GetValue("VideoLocation")
+            PictureLocation = AppKey.GetValue("PictureLocation")
+            VideoExtension = AppKey.GetValue("VideoExtension")
+            PictureExtension = AppKey.GetValue("PictureExtension")
+            VideoFolderFormat = AppKey.GetValue("VideoFolderFormat")
+            PictureFolderFormat = AppKey.GetValue("PictureFolderFormat")
+            RenameMODFile = AppKey.GetValue("RenameMODFile")
+            AppKey.Close()
             rtbSettings.Text = "Video folder location:" & vbCrLf & vbTab & VideoLocation & _
             vbCrLf & "Video folder name format:" & vbCrLf & vbTab & VideoFolderFormat & vbCrLf & _
             "Video file extensions:" & vbCrLf & vbTab & VideoExtension & vbCrLf & _
