@@ -12,7 +12,7 @@ Public Class frmMain
     Private CameraRoot As String
     Private TotalFound As Integer
     Private TotalCopied As Integer
-    Private Const TYPEVideo = 1
+    Private Const TypeVideo = 1
     Private Const TypePicture = 2
     ''' <summary>
     ''' Passed as ScanOnly. True only counts matches; False counts and copies them.
@@ -123,7 +123,7 @@ Public Class frmMain
         Dim RootLocation As String
         Dim FolderName As String
 
-        If FolderType = TYPEVideo Then
+        If FolderType = TypeVideo Then
             FolderFormat = VideoFolderFormat
             RootLocation = VideoLocation
         Else
@@ -181,7 +181,7 @@ Public Class frmMain
 
         ' The first pass only counts files, to size the progress bar. The second pass counts again
         ' while copying.
-        ScanCamera(TYPEVideo, CameraRoot, JustScan)
+        ScanCamera(TypeVideo, CameraRoot, JustScan)
         ScanCamera(TypePicture, CameraRoot, JustScan)
 
         lblStatus.Text = CStr(TotalFound) & " files found on the camera. Preparing to copy..."
@@ -195,7 +195,7 @@ Public Class frmMain
 
         ' Reset so the second pass counts again. Erasing requires that count to equal TotalCopied.
         TotalFound = 0
-        ScanCamera(TYPEVideo, CameraRoot, CopyFiles)
+        ScanCamera(TypeVideo, CameraRoot, CopyFiles)
         pbStatus.Refresh()
         ScanCamera(TypePicture, CameraRoot, CopyFiles)
 
@@ -245,7 +245,7 @@ Public Class frmMain
         ' =======================================================
         'for each expected file in this root folder, copy to destination
 
-        If FileType = TYPEVideo Then
+        If FileType = TypeVideo Then
             FileExtension = VideoExtension
         Else
             FileExtension = PictureExtension
