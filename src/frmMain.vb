@@ -217,8 +217,7 @@ Public Class frmMain
             End If
         Else
             If TotalCopied = TotalFound Then
-                Dim ans As MsgBoxResult
-                ans = MsgBox("Copying completed successfully. " & CStr(TotalFound) & " files found and " & CStr(TotalCopied) & " files copied.", MsgBoxStyle.Information, "File copy was successful!")
+                MsgBox("Copying completed successfully. " & CStr(TotalFound) & " files found and " & CStr(TotalCopied) & " files copied.", MsgBoxStyle.Information, "File copy was successful!")
             Else
                 MsgBox("File copy was NOT successful. " & CStr(TotalFound) & " files found and " & CStr(TotalCopied) & " files copied.", MsgBoxStyle.Critical, "File copy was NOT successful!")
             End If
@@ -237,7 +236,7 @@ Public Class frmMain
         'Scan each folder.  For each sub folder
         '  find if there is an expected file.
         '  and if found, copy the file to the expected folder.
-        For Each folder As Object In currentDirectory.GetDirectories()
+        For Each folder As DirectoryInfo In currentDirectory.GetDirectories()
             ' Subfolders are handled before the files of this folder.
             ScanCamera(FileType, folder.FullName, ScanOnly)
         Next
